@@ -56,6 +56,8 @@ Module Tools
     Public Const KEY_ALL_ACCESS As Short = &H3FS
     Public Const REG_OPTION_NON_VOLATILE As Short = 0
 
+    ' Without Windows' DLLs, stubs/ holds these functions under the same names.
+#If Not STUBS Then
     Public Declare Function FindClose Lib "kernel32" (ByVal hFindFile As Integer) As Integer
     Public Declare Function FindFirstFile Lib "kernel32" Alias "FindFirstFileA" (ByVal lpFileName As String, ByRef lpFindFileData As WIN32_FIND_DATA) As Integer
     Public Declare Function FindNextFile Lib "kernel32" Alias "FindNextFileA" (ByVal hFindFile As Integer, ByRef lpFindFileData As WIN32_FIND_DATA) As Integer
@@ -72,6 +74,7 @@ Module Tools
     Public Declare Function ImaRegQueryValueExNULL Lib "advapi32.dll" Alias "RegQueryValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal lpReserved As Integer, ByRef lpType As Integer, ByVal lpData As Integer, ByRef lpcbData As Integer) As Integer
     Public Declare Function ImaRegSetValueExString Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByVal lpValue As String, ByVal cbData As Integer) As Integer
     Public Declare Function ImaRegSetValueExLong Lib "advapi32.dll" Alias "RegSetValueExA" (ByVal hKey As Integer, ByVal lpValueName As String, ByVal Reserved As Integer, ByVal dwType As Integer, ByRef lpValue As Integer, ByVal cbData As Integer) As Integer
+#End If
 
     Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
 

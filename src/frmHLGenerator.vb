@@ -368,6 +368,142 @@ Public Class frmHLGenerator
 
     End Sub
 
+    Private Sub cmdStart_Click(sender As Object, e As EventArgs)
+
+        Dim I As Integer
+        Dim J As Integer
+        Dim intToBeChecked As Short = 0
+        Dim intNOTtoBeChecked As Short = 0
+        Dim arrParts() As String
+        Dim objOffice As Object
+        Dim objSheet As Object = Nothing
+        Dim objDocument As Object = Nothing
+
+        If bGLObLicenseExpired Then
+            Show30DaysWarning()
+            Exit Sub
+        End If
+
+        If ListViewPaths.Items.Count = 0 Then
+            MsgBox(Lang(21))
+            Exit Sub
+        End If
+
+        ' Green entries are scanned, red ones are left out without their "- ". Both arrays are
+        ' filled from index 1, as ScanDirectories reads them. ScanDirectories joins the parts of a
+        ' path with "\", so a "/" in an entry becomes "\" for the red ones to match.
+        For Each r As ListViewItem In ListViewPaths.Items
+            If Strings.Left(r.Text, 2) = "- " Then
+                intNOTtoBeChecked = intNOTtoBeChecked + 1
+                arrMOdPathNOTtoBeChecked(intNOTtoBeChecked) = Replace(Mid(r.Text, 3), "/", "\")
+            Else
+                intToBeChecked = intToBeChecked + 1
+                arrMOdPathToBeChecked(intToBeChecked) = Replace(r.Text, "/", "\")
+            End If
+        Next
+
+        If intToBeChecked = 0 Then
+            MsgBox(Lang(22))
+            Exit Sub
+        End If
+
+        For I = 1 To intToBeChecked
+            If Not Directory.Exists(arrMOdPathToBeChecked(I)) Then
+                MsgBox(Lang(25) & arrMOdPathToBeChecked(I) & Lang(26))
+                Exit Sub
+            End If
+        Next
+
+        ' ProcessFilter trims each part, so "*.txt | *.doc" keeps both kinds.
+        aMOdSplitFilterArray = Split(ComboBoxFilter.Text, "|")
+
+        ' A disabled Start tells cmdExit_Click and HLGenerator_FormClosing that a list is being made.
+        cmdStart.Enabled = False
+        bMOdCancel = False
+        lMOdArrayCount = 0
+        ReDim arrGLObLinks(2, 1000)
+
+        TextBoxStatus.Text = Lang(29)
+        For I = 1 To intToBeChecked
+            ScanDirectories(arrMOdPathToBeChecked(I), intNOTtoBeChecked)
+        Next
+
+        ' Row 2 holds the text of each hyperlink and travels with row 1 through the sort.
+        For I = 1 To lMOdArrayCount
+            If CheckBoxOnlyFilename.Checked Then
+                arrGLObLinks(2, I) = FileGetName(arrGLObLinks(1, I))
+            Else
+                arrGLObLinks(2, I) = arrGLObLinks(1, I)
+            End If
+        Next
+
+        If Not bMOdCancel Then
+            TextBoxStatus.Text = Lang(23)
+            HeapSortL(1, lMOdArrayCount, arrGLObLinks)
+        End If
+
+        If bMOdCancel Then
+            TextBoxStatus.Text = Lang(27)
+            cmdStart.Enabled = True
+            Exit Sub
+        End If
+
+        TextBoxStatus.Text = Lang(30)
+
+        Try
+            If RadioButtonMSExcel.Checked Then
+                objOffice = CreateObject("Excel.Application")
+            Else
+                objOffice = CreateObject("Word.Application")
+            End If
+        Catch ex As Exception
+            MsgBox(Lang(36))
+            TextBoxStatus.Text = ""
+            cmdStart.Enabled = True
+            Exit Sub
+        End Try
+
+        If RadioButtonMSExcel.Checked Then
+            objSheet = objOffice.Workbooks.Add.Worksheets(1)
+            If objSheet.Rows.Count < lMOdArrayCount Then
+                MsgBox(Lang(38) & objSheet.Rows.Count & Lang(39))
+                End
+            End If
+        Else
+            objDocument = objOffice.Documents.Add
+        End If
+
+        For I = 1 To lMOdArrayCount
+
+            ' With the path parts separated, each part of the path stands on its own and the
+            ' last one, the file name, carries the hyperlink.
+            If CheckBoxPathSeparated.Enabled And CheckBoxPathSeparated.Checked Then
+                arrParts = Split(arrGLObLinks(1, I), "\")
+            Else
+                arrParts = New String() {arrGLObLinks(2, I)}
+            End If
+
+            If RadioButtonMSExcel.Checked Then
+                For J = 0 To UBound(arrParts) - 1
+                    objSheet.Cells(I, J + 1).Value = arrParts(J)
+                Next
+                objSheet.Hyperlinks.Add(objSheet.Cells(I, UBound(arrParts) + 1), arrGLObLinks(1, I), "", "", arrParts(UBound(arrParts)))
+            Else
+                For J = 0 To UBound(arrParts) - 1
+                    objOffice.Selection.TypeText(arrParts(J) & vbTab)
+                Next
+                objDocument.Hyperlinks.Add(objOffice.Selection.Range, arrGLObLinks(1, I), "", "", arrParts(UBound(arrParts)))
+                objOffice.Selection.TypeParagraph()
+            End If
+        Next
+
+        objOffice.Visible = True
+
+        TextBoxStatus.Text = Lang(28)
+        cmdStart.Enabled = True
+
+    End Sub
+
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
         ' Only sets the flag. ScanDirectories polls it after DoEvents lets this click be
         ' processed.
