@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 <ProgId("Excel.Application")>
 Public Class ExcelApplication
 
-    Public ReadOnly Workbooks As New ExcelWorkbooks
+    Public ReadOnly Workbooks As New OfficeCollection(Of ExcelWorkbook)
 
     Private bVisible As Boolean
 
@@ -24,17 +24,6 @@ Public Class ExcelApplication
             End If
         End Set
     End Property
-
-End Class
-
-Public Class ExcelWorkbooks
-
-    Friend ReadOnly Added As New List(Of ExcelWorkbook)
-
-    Public Function Add() As ExcelWorkbook
-        Added.Add(New ExcelWorkbook)
-        Return Added(Added.Count - 1)
-    End Function
 
 End Class
 

@@ -7,7 +7,7 @@ Imports System.Runtime.InteropServices
 <ProgId("Word.Application")>
 Public Class WordApplication
 
-    Public ReadOnly Documents As New WordDocuments
+    Public ReadOnly Documents As New OfficeCollection(Of WordDocument)
 
     Private bVisible As Boolean
 
@@ -33,17 +33,6 @@ Public Class WordApplication
             End If
         End Set
     End Property
-
-End Class
-
-Public Class WordDocuments
-
-    Friend ReadOnly Added As New List(Of WordDocument)
-
-    Public Function Add() As WordDocument
-        Added.Add(New WordDocument)
-        Return Added(Added.Count - 1)
-    End Function
 
 End Class
 

@@ -63,4 +63,14 @@ Module Helpers
         Return Replace(Folder, "/", "\")
     End Function
 
+    ' A hyperlink to a file, as the output programs print it when the link shows the whole path.
+    Function Link(File As String) As String
+        Return Win(File) & " <" & Win(File) & ">"
+    End Function
+
+    ' What the output programs print: a line each.
+    Function Lines(ParamArray Texts() As String) As String
+        Return String.Join(Environment.NewLine, Texts) & Environment.NewLine
+    End Function
+
 End Module

@@ -11,11 +11,7 @@ Public Class StartTests
 
         Dim Output As String = Start(Form)
 
-        Dim Expected As String = ""
-        For Each File As String In {"One/alpha.doc", "One/Beta.TXT", "Two/delta.txt", "Two/Sub/Charlie.DOC"}
-            Expected &= Win(Root & "/" & File) & " <" & Win(Root & "/" & File) & ">" & vbLf
-        Next
-        Assert.Equal(Expected, Replace(Output, vbCrLf, vbLf))
+        Assert.Equal(Lines(Link(Root & "/One/alpha.doc"), Link(Root & "/One/Beta.TXT"), Link(Root & "/Two/delta.txt"), Link(Root & "/Two/Sub/Charlie.DOC")), Output)
         Assert.Equal(Lang(28), Form.TextBoxStatus.Text)
         Assert.True(Form.cmdStart.Enabled)
         Form.Close()
@@ -28,7 +24,7 @@ Public Class StartTests
         Insert(Form, Root)
         Form.RadioButtonMSWord.Checked = True
 
-        Assert.Equal(Win(Root & "/A.txt") & " <" & Win(Root & "/A.txt") & ">" & vbLf & Win(Root & "/b.txt") & " <" & Win(Root & "/b.txt") & ">" & vbLf, Replace(Start(Form), vbCrLf, vbLf))
+        Assert.Equal(Lines(Link(Root & "/A.txt"), Link(Root & "/b.txt")), Start(Form))
         Form.Close()
     End Sub
 
