@@ -6,24 +6,15 @@ Imports System.Runtime.InteropServices
 
 <ProgId("Excel.Application")>
 Public Class ExcelApplication
+    Inherits OfficeApplication
 
     Public ReadOnly Workbooks As New OfficeCollection(Of ExcelWorkbook)
 
-    Private bVisible As Boolean
-
-    Public Property Visible As Boolean
-        Get
-            Return bVisible
-        End Get
-        Set(value As Boolean)
-            bVisible = value
-            If value Then
-                For Each Book As ExcelWorkbook In Workbooks.Added
-                    Book.Sheet.Print()
-                Next
-            End If
-        End Set
-    End Property
+    Protected Overrides Sub Print()
+        For Each Book As ExcelWorkbook In Workbooks.Added
+            Book.Sheet.Print()
+        Next
+    End Sub
 
 End Class
 

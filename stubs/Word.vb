@@ -6,10 +6,9 @@ Imports System.Runtime.InteropServices
 
 <ProgId("Word.Application")>
 Public Class WordApplication
+    Inherits OfficeApplication
 
     Public ReadOnly Documents As New OfficeCollection(Of WordDocument)
-
-    Private bVisible As Boolean
 
     ' The insertion point, at the end of the document last added.
     Public ReadOnly Property Selection As WordSelection
@@ -18,21 +17,13 @@ Public Class WordApplication
         End Get
     End Property
 
-    Public Property Visible As Boolean
-        Get
-            Return bVisible
-        End Get
-        Set(value As Boolean)
-            bVisible = value
-            If value Then
-                For Each Document As WordDocument In Documents.Added
-                    For Each Paragraph As String In Split(Document.Text.ToString().TrimEnd(vbCr), vbCr)
-                        Console.WriteLine(Paragraph)
-                    Next
-                Next
-            End If
-        End Set
-    End Property
+    Protected Overrides Sub Print()
+        For Each Document As WordDocument In Documents.Added
+            For Each Paragraph As String In Split(Document.Text.ToString().TrimEnd(vbCr), vbCr)
+                Console.WriteLine(Paragraph)
+            Next
+        Next
+    End Sub
 
 End Class
 
