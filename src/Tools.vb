@@ -148,7 +148,7 @@ Fehler_Handler:
         On Error Resume Next
         AppGetSettingLong = CInt(ReadValue)
         On Error GoTo 0
-        If AppGetSettingLong = 1777777777 Then AppGetSettingLong = CInt(p_Default)
+        If AppGetSettingLong = 1777777777 Then AppGetSettingLong = Val(p_Default)
         Exit Function
 Fehler_Handler:
         MsgBox("Recorder could not read the registry key: 'HKEY_CURRENT_USER\Software\VB and VBA Program Settings\HyperlinkListGenerator'." & Chr(13) & "Please check permissions for that key. This can be done in REGEDIT." & Chr(13) & Chr(13) & "Der Recorder kann den Registry Schlüssel: 'HKEY_CURRENT_USER\Software\VB and VBA Program Settings\HyperlinkListGenerator' nicht lesen." & Chr(13) & "Bitte Zugriffsrechte prüfen. Dies kann mit REGEDIT erfolgen.")

@@ -218,6 +218,7 @@ Public Class frmHLGenerator
         If Not cmdStart.Enabled Then
             'wird gerade bearbeitet
             MsgBox(Lang(35))
+            e.Cancel = True
         End If
 
     End Sub
@@ -554,7 +555,7 @@ Public Class frmHLGenerator
             Do
                 Application.DoEvents()
 
-                If bMOdCancel Then Return ' stop searching for files !
+                If bMOdCancel Then Exit Do ' stop searching for files !
 
                 FileName = TrimNull(FData.cFileName) 'remove empty character
                 DirName = FileName
@@ -642,6 +643,7 @@ Public Class frmHLGenerator
 
 EXITROUTINE:
 
+        Result = FindClose(FHandle)
         MsgBox(Lang(24))
         bMOdCancel = True
 

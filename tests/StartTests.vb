@@ -70,18 +70,19 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub StopEndsTheRunWithoutOutputAndExitWaitsForIt()
+    Sub StopEndsTheRunWithoutOutputAndExitOrClosingWaitsForIt()
         Dim Root As String = MakeFolder("a.txt", "b.txt")
         Dim Form As frmHLGenerator = OpenForm()
         Insert(Form, Root)
         AddHandler Form.TextBoxProcess.TextChanged, Sub()
                                                       If Form.TextBoxProcess.Text = "" Or Messages.Count > 0 Then Return
                                                       Form.cmdExit.PerformClick()
+                                                      Form.Close()
                                                       Form.cmdCancel.PerformClick()
                                                   End Sub
 
         Assert.Equal("", Start(Form))
-        Assert.Equal({Lang(35)}, Messages)
+        Assert.Equal({Lang(35), Lang(35)}, Messages)
         Assert.False(Form.IsDisposed)
         Assert.Equal(Lang(27), Form.TextBoxStatus.Text)
         Assert.True(Form.cmdStart.Enabled)

@@ -46,6 +46,7 @@ Public Class WindowTests
         Assert.True(Form.IsDisposed)
 
         Form = OpenForm(True)
+        Assert.Equal(0, AppGetSettingLong("HLGSettings", "Missing"))
         Assert.Equal({Root, "- " & Root}, {Form.ListViewPaths.Items(0).Text, Form.ListViewPaths.Items(1).Text})
         Assert.Equal({Color.Green, Color.Red}, {Form.ListViewPaths.Items(0).ForeColor, Form.ListViewPaths.Items(1).ForeColor})
         Assert.Equal({True, True, True, True, False}, {Form.RadioButtonMSWord.Checked, Form.RadioButtonDeutsch.Checked, Form.CheckBoxPathSeparated.Checked, Form.CheckBoxOnlyFilename.Checked, Form.CheckBoxPathSeparated.Enabled})
