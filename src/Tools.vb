@@ -4,7 +4,7 @@ Module Tools
 
     Public Const APP_REG_NAME As String = "HyperlinkListGenerator"
 
-    Public Const MAX_PATH2 As Integer = 260
+    Public Const MAX_PATH As Integer = 260
 
     Public Structure FILETIME
         Dim dwLowDateTime As Integer
@@ -27,7 +27,7 @@ Module Tools
         ''' <summary>
         ''' Fixed-length arrays hold 260 characters for the file name and 14 for the short name.
         ''' </summary>
-        <VBFixedString(MAX_PATH2), MarshalAs(UnmanagedType.ByValArray, SizeConst:=MAX_PATH2)> Public cFileName() As Char
+        <VBFixedString(MAX_PATH), MarshalAs(UnmanagedType.ByValArray, SizeConst:=MAX_PATH)> Public cFileName() As Char
         <VBFixedString(14), MarshalAs(UnmanagedType.ByValArray, SizeConst:=14)> Public cAlternate() As Char
     End Structure
 

@@ -27,12 +27,12 @@ Module Kernel32
     End Function
 
     ' Fills lpFindFileData with the next entry as Windows does: its attributes (the directory bit
-    ' among them) and its name padded with nulls to MAX_PATH2. Returns 0 after the last entry.
+    ' among them) and its name padded with nulls to MAX_PATH. Returns 0 after the last entry.
     Public Function FindNextFile(ByVal hFindFile As Integer, ByRef lpFindFileData As WIN32_FIND_DATA) As Integer
         If Not Searches.ContainsKey(hFindFile) OrElse Searches(hFindFile).Count = 0 Then Return 0
         Dim Entry As FileSystemInfo = Searches(hFindFile).Dequeue()
         lpFindFileData.dwFileAttributes = Entry.Attributes
-        lpFindFileData.cFileName = Entry.Name.PadRight(MAX_PATH2, vbNullChar).ToCharArray()
+        lpFindFileData.cFileName = Entry.Name.PadRight(MAX_PATH, vbNullChar).ToCharArray()
         Return 1
     End Function
 
