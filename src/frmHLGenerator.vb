@@ -529,22 +529,22 @@ Public Class frmHLGenerator
 
         I = 0
 
-        Dim tadTempString As String
+        Dim StartFolder As String
 
         FData.dwFileAttributes = 0
 
-        tadTempString = p_strStartPath
-        If Strings.Right(tadTempString, 1) = "\" Then
-            tadTempString = Mid$(tadTempString, 1, Len(tadTempString) - 1)
+        StartFolder = p_strStartPath
+        If Strings.Right(StartFolder, 1) = "\" Then
+            StartFolder = Mid$(StartFolder, 1, Len(StartFolder) - 1)
         End If
 
-        Dim mvarP1 As String
+        Dim SearchPattern As String
 
         ' The Win32 search pattern needs a terminating null char. The trailing backslash is
         ' dropped first so the pattern never holds a doubled separator.
-        mvarP1 = (tadTempString + "\*.*" + vbNullChar)
+        SearchPattern = (StartFolder + "\*.*" + vbNullChar)
 
-        FHandle = FindFirstFile(mvarP1, FData) 'find all file/folder in current directory
+        FHandle = FindFirstFile(SearchPattern, FData) 'find all file/folder in current directory
         ' -1 is the invalid handle returned when nothing can be listed, for example a missing or
         ' inaccessible folder.
         If FHandle <> -1 Then 'must initialise FData before call. all members of FData are set to 0.
@@ -569,11 +569,11 @@ Public Class frmHLGenerator
 
                         If ProcessFilter(DirName) Then
                             'The filter fits !
-                            tadTempString = p_strStartPath
-                            If Strings.Right(tadTempString, 1) = "\" Then
-                                tadTempString = Mid$(tadTempString, 1, Len(tadTempString) - 1)
+                            StartFolder = p_strStartPath
+                            If Strings.Right(StartFolder, 1) = "\" Then
+                                StartFolder = Mid$(StartFolder, 1, Len(StartFolder) - 1)
                             End If
-                            FullFileName = tadTempString + "\" + DirName
+                            FullFileName = StartFolder + "\" + DirName
 
 
                             'Now, check also, if the filepath does NOT belong to the PathtobeNOTchecked array !
@@ -626,11 +626,11 @@ Public Class frmHLGenerator
                     ' Directories skip the file filter and the exclusion test and are always
                     ' descended into.
                     If (FData.dwFileAttributes And vbDirectory) Then
-                        tadTempString = p_strStartPath
-                        If Strings.Right(tadTempString, 1) = "\" Then
-                            tadTempString = Mid$(tadTempString, 1, Len(tadTempString) - 1)
+                        StartFolder = p_strStartPath
+                        If Strings.Right(StartFolder, 1) = "\" Then
+                            StartFolder = Mid$(StartFolder, 1, Len(StartFolder) - 1)
                         End If
-                        FullFileName = tadTempString + "\" + DirName
+                        FullFileName = StartFolder + "\" + DirName
 
                         Application.DoEvents()
                         ScanDirectories(FullFileName, p_intArrNOTtoBeCheckedCounter)
