@@ -521,9 +521,7 @@ Public Class frmHLGenerator
         Dim FHandle As Integer
         Dim FData As WIN32_FIND_DATA
         Dim FileName As String
-        Dim DirName As String
         Dim FullFileName As String
-        Dim Result As Integer
         Dim I As Integer
         Dim bolFound As Boolean
 
@@ -549,31 +547,27 @@ Public Class frmHLGenerator
         ' inaccessible folder.
         If FHandle <> -1 Then 'must initialise FData before call. all members of FData are set to 0.
 
-            FileName = TrimNull(FData.cFileName) 'remove empty character
-            DirName = FileName
-
             Do
                 Application.DoEvents()
 
                 If bMOdCancel Then Exit Do ' stop searching for files !
 
                 FileName = TrimNull(FData.cFileName) 'remove empty character
-                DirName = FileName
 
                 'skip  . and ..
-                If DirName <> "." And DirName <> ".." Then
+                If FileName <> "." And FileName <> ".." Then
 
                     'if this is a file
                     If (FData.dwFileAttributes And vbDirectory) = 0 Then
                         'if this is a file, use this function directly
 
-                        If ProcessFilter(DirName) Then
+                        If ProcessFilter(FileName) Then
                             'The filter fits !
                             StartFolder = p_strStartPath
                             If Strings.Right(StartFolder, 1) = "\" Then
                                 StartFolder = Mid$(StartFolder, 1, Len(StartFolder) - 1)
                             End If
-                            FullFileName = StartFolder + "\" + DirName
+                            FullFileName = StartFolder + "\" + FileName
 
 
                             'Now, check also, if the filepath does NOT belong to the PathtobeNOTchecked array !
@@ -630,7 +624,7 @@ Public Class frmHLGenerator
                         If Strings.Right(StartFolder, 1) = "\" Then
                             StartFolder = Mid$(StartFolder, 1, Len(StartFolder) - 1)
                         End If
-                        FullFileName = StartFolder + "\" + DirName
+                        FullFileName = StartFolder + "\" + FileName
 
                         Application.DoEvents()
                         ScanDirectories(FullFileName, p_intArrNOTtoBeCheckedCounter)
@@ -638,12 +632,12 @@ Public Class frmHLGenerator
                 End If
             Loop While FindNextFile(FHandle, FData) <> 0
         End If
-        Result = FindClose(FHandle)
+        FindClose(FHandle)
         GoTo CLEARPROCESS
 
 EXITROUTINE:
 
-        Result = FindClose(FHandle)
+        FindClose(FHandle)
         MsgBox(Lang(24))
         bMOdCancel = True
 
