@@ -714,8 +714,8 @@ CLEARPROCESS:
 
         ' The saved size is capped to the primary screen so the clamping below can always keep the
         ' window fully visible.
-        lngWidth = Val(AppGetSettingLong("HLGSettings", "Width", APP_STD_WIDTH))
-        lngHeight = Val(AppGetSettingLong("HLGSettings", "Height", APP_STD_HEIGHT))
+        lngWidth = AppGetSettingLong("HLGSettings", "Width", APP_STD_WIDTH)
+        lngHeight = AppGetSettingLong("HLGSettings", "Height", APP_STD_HEIGHT)
 
         If lngWidth > Screen.PrimaryScreen.Bounds.Width Then lngWidth = Screen.PrimaryScreen.Bounds.Width
         If lngHeight > Screen.PrimaryScreen.Bounds.Height Then lngHeight = Screen.PrimaryScreen.Bounds.Height
