@@ -189,8 +189,8 @@ Public Class frmHLGenerator
 
     Private Sub cmdDelete_Click(sender As Object, e As EventArgs) Handles cmdDelete.Click
 
-        For Each objtargetcfolder As ListViewItem In ListViewPaths.SelectedItems
-            ListViewPaths.Items.Remove(objtargetcfolder)
+        For Each objTargetFolder As ListViewItem In ListViewPaths.SelectedItems
+            ListViewPaths.Items.Remove(objTargetFolder)
         Next
 
     End Sub
